@@ -1,0 +1,68 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+
+Public Class StartTests
+    Inherits FormTest
+
+    <Theory>
+    <InlineData("en-US", "Ready", "Single exposure")>
+    <InlineData("de-DE", "Bereit", "Einzelaufnahme")>
+    Public Sub MainWindowStartsInTheUserLanguageWithTheSavedSettings(ByVal culture As String, ByVal ready As String, ByVal title As String)
+        My.Settings.AnzahlAufnahmen = "7"
+        My.Settings.Savetime = "15"
+        My.Settings.Spiegel = False
+        My.Settings.Port = "LPT2(0278)"
+        Dim form As FormTimer = OpenTimer(culture)
+        Assert.Equal(ready, form.LbStatus.Text)
+        Assert.Equal(title, form.GroupBox3.Text)
+        Assert.Equal("DSLR Timer 1.10", form.Text)
+        Assert.Equal(7D, form.AnzahlAufnahmen.Value)
+        Assert.Equal(15D, form.SaveTime.Value)
+        Assert.False(form.Spiegel.Checked)
+        Assert.Equal("LPT2(0278)", form.CbPort.Text)
+    End Sub
+
+    <Fact>
+    Public Sub WindowComesBackWhereItWasClosed()
+        Dim form As FormTimer = OpenTimer()
+        form.Location = New Point(137, 91)
+        form.Close()
+        Assert.Equal(New Point(137, 91), OpenTimer().Location)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateCheckShowsTheDownloadButtonOnlyForANewerVersion()
+        ' The update server stand-in, serving a folder of the test's own on the port that App.config names.
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "dslrtimer-update")
+        Directory.CreateDirectory(folder)
+        Dim versionFile As String = Path.Combine(folder, "version.txt")
+        Using server As Process = Process.Start(New ProcessStartInfo("python3", "-m http.server 8081 --bind 127.0.0.1 --directory " & folder) With {.UseShellExecute = False})
+            Try
+                For Each offer In {New With {.Version = "1.11", .Shown = True}, New With {.Version = "1.10.0.0", .Shown = False}}
+                    File.WriteAllText(versionFile, offer.Version & vbLf & "http://localhost:8081/DSLRTimer.zip" & vbLf)
+                    WaitForServer("http://localhost:8081/version.txt")
+                    Dim form As FormTimer = OpenTimer()
+                    Tick(form.TimerVersionCheck)
+                    Assert.Equal(offer.Shown, form.BtDownload.Visible)
+                    form.Close()
+                Next
+            Finally
+                server.Kill()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Sub WaitForServer(ByVal url As String)
+        For attempt As Integer = 1 To 50
+            Try
+                Using client As New WebClient
+                    client.DownloadString(url)
+                    Return
+                End Using
+            Catch ex As WebException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+End Class
