@@ -9,16 +9,19 @@ Public Class StartTests
     <InlineData("en-US", "Ready", "Single exposure")>
     <InlineData("de-DE", "Bereit", "Einzelaufnahme")>
     Public Sub MainWindowStartsInTheUserLanguageWithTheSavedSettings(ByVal culture As String, ByVal ready As String, ByVal title As String)
+        ' Saved and read back as at the last close and the next start; the rest keep their defaults.
+        My.Settings.Reset()
         My.Settings.AnzahlAufnahmen = "7"
-        My.Settings.Savetime = "15"
         My.Settings.Spiegel = False
         My.Settings.Port = "LPT2(0278)"
+        My.Settings.Save()
+        My.Settings.Reload()
         Dim form As FormTimer = OpenTimer(culture)
         Assert.Equal(ready, form.LbStatus.Text)
         Assert.Equal(title, form.GroupBox3.Text)
         Assert.Equal("DSLR Timer 1.10", form.Text)
         Assert.Equal(7D, form.AnzahlAufnahmen.Value)
-        Assert.Equal(15D, form.SaveTime.Value)
+        Assert.Equal(20D, form.SaveTime.Value)
         Assert.False(form.Spiegel.Checked)
         Assert.Equal("LPT2(0278)", form.CbPort.Text)
     End Sub
