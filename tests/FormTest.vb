@@ -19,6 +19,25 @@ Public MustInherit Class FormTest
         GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(timer, {EventArgs.Empty})
     End Sub
 
+    Protected Shared Sub Click(ByVal form As Form, ByVal name As String)
+        DirectCast(form.Controls.Find(name, True)(0), Button).PerformClick()
+    End Sub
+
+    ' Runs action, which shows a modal window, and hands that window to answer, which must close it.
+    Protected Shared Sub WithModal(ByVal action As Action, ByVal answer As Action(Of Form))
+        Using watcher As New Timer With {.Interval = 50}
+            AddHandler watcher.Tick, Sub()
+                                         Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                                         If dialog IsNot Nothing Then
+                                             watcher.Stop()
+                                             answer(dialog)
+                                         End If
+                                     End Sub
+            watcher.Start()
+            action()
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             form.Close()
