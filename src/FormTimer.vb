@@ -360,16 +360,16 @@ Public Class FormTimer
             Catch ex As Exception
             End Try
         Next
-        ' The saved port stays selectable even when it is not present right now.
-        If Not CbPort.Items.Contains(My.Settings.Port) Then
-            CbPort.Items.Add(My.Settings.Port)
-        End If
         ' ShutterOn parses the hex address in parentheses, so these entries must keep the form
         ' "LPTn(hhhh)".
         CbPort.Items.Add("LPT1(0378)")
         CbPort.Items.Add("LPT2(0278)")
         CbPort.Items.Add("LPT3(03BC)")
         CbPort.Items.Add("LPTx")
+        ' The saved port stays selectable even when it is not present right now.
+        If Not CbPort.Items.Contains(My.Settings.Port) Then
+            CbPort.Items.Add(My.Settings.Port)
+        End If
     End Sub
 
     Private Sub AnzahlAufnahmen_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnzahlAufnahmen.ValueChanged
