@@ -1,4 +1,6 @@
+Imports System.Diagnostics
 Imports System.Globalization
+Imports System.IO
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -37,6 +39,45 @@ Public MustInherit Class FormTest
             action()
         End Using
     End Sub
+
+    ' Opens the main window on COM1 in the given COM mode and runs action. COM1 is a pseudo-terminal from socat
+    ' whose far end is a file; the serial device stand-in (stubs/serial, preloaded as README.md says) keeps
+    ' the RTS and DTR lines. Gives what the far end saw: the bytes, then the changes of the modem lines.
+    Protected Function AtFarEnd(ByVal mode As Integer, ByVal action As Action(Of FormTimer)) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "dslrtimer-com")
+        Directory.CreateDirectory(folder)
+        Dim received As String = Path.Combine(folder, "received")
+        Dim lines As String = Path.Combine(folder, "lines")
+        File.Delete(received)
+        File.Delete(lines)
+        File.Delete("COM1")
+        Environment.SetEnvironmentVariable("SERIAL_LINES_FILE", lines)
+        Dim farEnd As Func(Of String) = Function() If(File.Exists(received), File.ReadAllText(received), "") & If(File.Exists(lines), File.ReadAllText(lines), "")
+        Dim form As FormTimer = Nothing
+        Using socat As Process = Process.Start(New ProcessStartInfo("socat", "-u pty,raw,echo=0,link=COM1 CREATE:" & received) With {.UseShellExecute = False})
+            Try
+                For attempt As Integer = 1 To 50
+                    If File.Exists("COM1") Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+                My.Settings.Port = "COM1"
+                My.Settings.ComPortMode = mode
+                form = OpenTimer()
+                action(form)
+                ' socat passes the bytes on in its own time: wait until what arrived stays the same.
+                Dim seen As String = farEnd()
+                For attempt As Integer = 1 To 50
+                    Threading.Thread.Sleep(100)
+                    If seen <> "" AndAlso seen = farEnd() Then Exit For
+                    seen = farEnd()
+                Next
+                Return seen
+            Finally
+                form?.Close()
+                socat.Kill()
+            End Try
+        End Using
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToArray()
