@@ -21,6 +21,14 @@ Public MustInherit Class FormTest
         GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(timer, {EventArgs.Empty})
     End Sub
 
+    ' Waits up to five seconds for ready to hold.
+    Protected Shared Sub WaitUntil(ByVal ready As Func(Of Boolean))
+        For attempt As Integer = 1 To 50
+            If ready() Then Return
+            Threading.Thread.Sleep(100)
+        Next
+    End Sub
+
     Protected Shared Sub Click(ByVal form As Form, ByVal name As String)
         DirectCast(form.Controls.Find(name, True)(0), Button).PerformClick()
     End Sub
@@ -56,10 +64,7 @@ Public MustInherit Class FormTest
         Dim form As FormTimer = Nothing
         Using socat As Process = Process.Start(New ProcessStartInfo("socat", "-u pty,raw,echo=0,link=COM1 CREATE:" & received) With {.UseShellExecute = False})
             Try
-                For attempt As Integer = 1 To 50
-                    If File.Exists("COM1") Then Exit For
-                    Threading.Thread.Sleep(100)
-                Next
+                WaitUntil(Function() File.Exists("COM1"))
                 My.Settings.Port = "COM1"
                 My.Settings.ComPortMode = mode
                 form = OpenTimer()

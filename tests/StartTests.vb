@@ -44,7 +44,7 @@ Public Class StartTests
             Try
                 For Each offer In {New With {.Version = "1.11", .Shown = True}, New With {.Version = "1.10.0.0", .Shown = False}}
                     File.WriteAllText(versionFile, offer.Version & vbLf & "http://localhost:8081/DSLRTimer.zip" & vbLf)
-                    WaitForServer("http://localhost:8081/version.txt")
+                    WaitUntil(Function() ServerAnswers("http://localhost:8081/version.txt"))
                     Dim form As FormTimer = OpenTimer()
                     Tick(form.TimerVersionCheck)
                     Assert.Equal(offer.Shown, form.BtDownload.Visible)
@@ -56,16 +56,14 @@ Public Class StartTests
         End Using
     End Sub
 
-    Private Shared Sub WaitForServer(ByVal url As String)
-        For attempt As Integer = 1 To 50
-            Try
-                Using client As New WebClient
-                    client.DownloadString(url)
-                    Return
-                End Using
-            Catch ex As WebException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
-    End Sub
+    Private Shared Function ServerAnswers(ByVal url As String) As Boolean
+        Try
+            Using client As New WebClient
+                client.DownloadString(url)
+                Return True
+            End Using
+        Catch ex As WebException
+            Return False
+        End Try
+    End Function
 End Class
