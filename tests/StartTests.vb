@@ -40,6 +40,12 @@ Public Class StartTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), "dslrtimer-update")
         Directory.CreateDirectory(folder)
         Dim versionFile As String = Path.Combine(folder, "version.txt")
+        ' A recording xdg-open, first on PATH: the download button hands the address to it.
+        Dim opened As String = Path.Combine(folder, "opened")
+        File.Delete(opened)
+        File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & opened & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(folder, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
         Using server As Process = Process.Start(New ProcessStartInfo("python3", "-m http.server 8081 --bind 127.0.0.1 --directory " & folder) With {.UseShellExecute = False})
             Try
                 For Each offer In {New With {.Version = "1.11", .Shown = True}, New With {.Version = "1.10.0.0", .Shown = False}}
@@ -48,6 +54,11 @@ Public Class StartTests
                     Dim form As FormTimer = OpenTimer()
                     Tick(form.TimerVersionCheck)
                     Assert.Equal(offer.Shown, form.BtDownload.Visible)
+                    If offer.Shown Then
+                        form.BtDownload.PerformClick()
+                        WaitUntil(Function() File.Exists(opened) AndAlso File.ReadAllText(opened) <> "")
+                        Assert.Equal("http://localhost:8081/DSLRTimer.zip", File.ReadAllText(opened).Trim())
+                    End If
                     form.Close()
                 Next
             Finally

@@ -1,6 +1,7 @@
 ' Stand-in for ClUpdateCheck of the maker's shared library LibBtCommon, which can't be had.
 ' The update server's address is the setting UpdateUrl in the program's App.config. It answers in plain
-' text: first line the newest version, second line its download address.
+' text: first line the newest version, second line its download address. The download address goes to the
+' desktop's opener, xdg-open, since Mono's Process.Start of an address fails here.
 Imports System.Configuration
 Imports System.Diagnostics
 Imports System.Net
@@ -28,7 +29,7 @@ Public Class ClUpdateCheck
         End Try
         If newest > running Then
             RaiseEvent NewVersionAvailable()
-            If download Then Process.Start(address.AbsoluteUri)
+            If download Then Process.Start("xdg-open", address.AbsoluteUri)
         End If
     End Sub
 End Class
