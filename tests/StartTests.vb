@@ -11,6 +11,10 @@ Public Class StartTests
     Public Sub MainWindowStartsInTheUserLanguageWithTheSavedSettings(ByVal culture As String, ByVal ready As String, ByVal title As String)
         ' Saved and read back as at the last close and the next start; the rest keep their defaults.
         My.Settings.Reset()
+        ' Each setting set to its default, so that Save writes its value and not an empty one.
+        For Each setting In My.Settings.Properties
+            My.Settings(setting.Name) = My.Settings(setting.Name)
+        Next
         My.Settings.AnzahlAufnahmen = "7"
         My.Settings.Spiegel = False
         My.Settings.Port = "LPT2(0278)"
