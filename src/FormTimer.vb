@@ -81,7 +81,11 @@ Public Class FormTimer
             If Mid(CbPort.Text, 1, 3) = "COM" Then
                 Dim ComPort As String
                 ComPort = CbPort.Text
-                ' The port is opened on the first ShutterOn and stays open until the form closes.
+                ' The port is opened on the first ShutterOn and stays open until the form closes or
+                ' another COM port is chosen.
+                If SerialPortTimer.IsOpen And SerialPortTimer.PortName <> ComPort Then
+                    SerialPortTimer.Close()
+                End If
                 If Not (SerialPortTimer.IsOpen = True) Then
                     SerialPortTimer.PortName = ComPort
                     SerialPortTimer.Open()
