@@ -281,6 +281,7 @@ Public Class FormTimer
             Start.Text = Lang.Text("Fortsetzen")
             LbStatus.Text = Lang.Text("Abschliessen")
         Else
+            enable_field_serie(False)
             Start.Text = Lang.Text("Pause")
             LbStatus.Text = Lang.Text("Aufnahme")
         End If
