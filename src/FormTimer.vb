@@ -466,7 +466,7 @@ Public Class FormTimer
                 LbStatus.ForeColor = Color.Black
                 LbStatus.BackColor = Color.LightGreen
                 ' Seconds of the series already used, kept for the progress bar after a pause.
-                elapsed = dGesamtDauer - drestdauer - 1
+                elapsed = elapsed + dGesamtDauer - drestdauer - 1
             Case Else
                 LbStatus.ForeColor = Color.White
         End Select
