@@ -26,7 +26,7 @@ Public Class FormTimer
     Private Uimod As New LibBtCommon.ClUiModify
 
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormTimer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Lang.UiTranslate(Me, ToolTipTimer)
         Lang.UiTranslate(FormLPTx)
         SetColors()
@@ -483,7 +483,7 @@ Public Class FormTimer
         calculate()
     End Sub
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FormTimer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Uimod.FormLayout2Settings(Me)
         My.Settings.Rausch = Rausch.Checked
         My.Settings.Spiegel = Spiegel.Checked
