@@ -62,7 +62,7 @@ Public Class FormTimer
             If Mid(CbPort.Text, 1, 3) = "LPT" Then
                 ' The parallel port is written only when IntPtr.Size is 4, that is in a 32-bit
                 ' process. In a 64-bit process, choosing an LPT entry switches nothing.
-                If IntPtr.Size.ToString = 4 Then
+                If IntPtr.Size = 4 Then
                     Dim testadr As Integer
                     If Mid(CbPort.Text, 1, 4) = "LPTx" Then
                         testadr = My.Settings.Portadr
@@ -131,7 +131,7 @@ Public Class FormTimer
                 End If
             End If
             If Mid(CbPort.Text, 1, 3) = "LPT" Then
-                If IntPtr.Size.ToString = 4 Then
+                If IntPtr.Size = 4 Then
                     Dim testadr As Integer
                     If Mid(CbPort.Text, 1, 4) = "LPTx" Then
                         testadr = My.Settings.Portadr
