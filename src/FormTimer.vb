@@ -139,11 +139,9 @@ Public Class FormTimer
                         testadr = Val("&H" & Mid(CbPort.Text, 6, 4))
                     End If
                     Dim Lptout32 As Integer
-                    Dim tmp As Integer
-                    ' This is the inverse mask of the bit set in ShutterOn. Pinout 4 gives 255-4 =
-                    ' 251, and the AND then clears only that pin.
-                    tmp = 255 - (2 ^ (My.Settings.Pinout - 2))
-                    Lptout32 = Inp(testadr) And tmp
+                    ' The AND takes the inverse mask of the bit set in ShutterOn. Pinout 4 gives
+                    ' 255-4 = 251, and the AND then clears only that pin.
+                    Lptout32 = Inp(testadr) And (255 - (2 ^ (My.Settings.Pinout - 2)))
                     Out(testadr, Lptout32)
                 End If
             End If
@@ -359,9 +357,7 @@ Public Class FormTimer
         CbPort.Items.Clear()
         For iai = 0 To My.Computer.Ports.SerialPortNames.Count - 1
             Try
-                Dim tmp As String
-                tmp = My.Computer.Ports.SerialPortNames(iai)
-                CbPort.Items.Add(tmp)
+                CbPort.Items.Add(My.Computer.Ports.SerialPortNames(iai))
             Catch ex As Exception
             End Try
         Next
